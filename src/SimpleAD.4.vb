@@ -1,0 +1,233 @@
+Imports System
+Imports System.DirectoryServices
+Imports WbemScripting
+Imports Microsoft.Office.Interop
+Partial Public Class SimpleAD
+    Inherits System.Windows.Forms.Form
+
+#Region "System Info"
+    ''' <summary>
+    ''' Adds one list row per comma-separated computer name. Columns follow the class order in
+    ''' Win32: OS caption, service pack, processors, memory, disks, network adapters, video, sound,
+    ''' printers.
+    ''' </summary>
+    Public Sub sysinfo(ByVal WhatPC As String)
+        ' Split always returns at least one element, so an empty input still produces one row.
+        ' Entries keep their spaces; they are trimmed only when connecting.
+        Dim toStart() As String = WhatPC.Split(",")
+        Dim ComputerStr As String
+        Dim Win32() As String = {"Win32_OperatingSystem", "Win32_Processor", "Win32_ComputerSystem", "Win32_LogicalDisk", "Win32_NetworkAdapter", "Win32_VideoController", "Win32_SoundDevice", "Win32_Printer"}
+        Const Win32_OS As Integer = 0
+        Const Win32_CPU As Integer = 1
+        Const Win32_CS As Integer = 2
+        Const Win32_HDD As Integer = 3
+        Const Win32_Network As Integer = 4
+        Const Win32_VidCard As Integer = 5
+
+        Dim Col(5)() As String
+        Col(Win32_OS) = New String() {"Caption", "CSDVersion"}
+        Col(Win32_CPU) = New String() {"Caption"}
+        Col(Win32_CS) = New String() {"TotalPhysicalMemory"}
+        Col(Win32_HDD) = New String() {"Caption", "Size", "FreeSpace"}
+        Col(Win32_Network) = New String() {"Name", "AdapterType", "MACAddress"}
+        Col(Win32_VidCard) = New String() {"Caption", "AdapterRAM", "VideoModeDescription"}
+
+        Dim retObjSet As WbemScripting.SWbemObjectSet
+        Dim LVI As ListViewItem
+        Dim objItem As WbemScripting.SWbemObject
+        If toStart.Length <> 0 Then
+            Prog_ListComputer.Value = 0
+            Prog_ListComputer.Show()
+            ' Step is an Integer, so the quotient is rounded. For example, 4 computers give 25 per
+            ' step, while 3 give 33 and the bar stops at 99.
+            Prog_ListComputer.Step = 100 / toStart.Length
+        End If
+        Prog_ListComputer.Show()
+        ' The loop runs on the UI thread, so the form is repainted by hand here and after each
+        ' computer.
+        Me.Update()
+        For Each ComputerStr In toStart
+            LVI = lst_sysinfo.Items.Add(ComputerStr)
+            Dim A As WbemScripting.SWbemServices
+            Dim I As Integer
+            Dim Osmang As WbemScripting.SWbemObject
+            Try
+                ' If the connection fails, the row holds only the name and "Failed to Connect",
+                ' and none of the classes are queried for that computer.
+                A = GetObject("winmgmts:\\" & ComputerStr.Trim)
+            Catch
+                LVI.SubItems.Add("Failed to Connect")
+                Continue For
+            End Try
+            For I = 0 To 7
+                retObjSet = A.InstancesOf(Win32(I), 16)
+                ' Resetting tmp for each class keeps one column per class. A class with no
+                ' instances still adds an empty column.
+                Dim tmp As Object = ""
+                If Win32(I) = "Win32_OperatingSystem" Then
+                    For Each Osmang In retObjSet
+                        ' The operating system contributes two columns per instance, caption and
+                        ' service pack.
+                        LVI.SubItems.Add(Osmang.Properties_.Item("Caption", 0).Value.ToString)
+                        LVI.SubItems.Add(Osmang.Properties_.Item("CSDVersion", 0).Value.ToString)
+                    Next
+                End If
+                If Win32(I) = "Win32_Processor" Then
+                    For Each Osmang In retObjSet
+                        If tmp <> "" Then
+                            tmp = tmp & ", " & Osmang.Properties_.Item("Name", 0).Value.ToString.Trim
+                        Else
+                            tmp = Osmang.Properties_.Item("Name", 0).Value.ToString.Trim
+                        End If
+                    Next
+                    LVI.SubItems.Add(tmp)
+                End If
+                If Win32(I) = "Win32_ComputerSystem" Then
+                    For Each Osmang In retObjSet
+                        ' The value is in bytes and is shown in MB until it reaches 1000 MB, then
+                        ' in GB. For example, 8589934592 bytes is 8192 MB, shown as 8GB. A value
+                        ' of 0 is kept as "0" without a unit. Each instance overwrites tmp, so
+                        ' only the last one is shown.
+                        tmp = Osmang.Properties_.Item("TotalPhysicalMemory", 0).Value.ToString
+                        If Int(tmp) > 0 Then
+                            tmp = Math.Round(((Int(tmp) / 1024) / 1024)).ToString
+                            If Int(tmp) >= 1000 Then
+                                tmp = Math.Round(((Int(tmp) / 1024))).ToString & "GB"
+                            Else
+                                tmp = tmp & "MB"
+                            End If
+                        End If
+                    Next
+                    LVI.SubItems.Add(tmp)
+                End If
+                If Win32(I) = "Win32_LogicalDisk" Then
+                    For Each Osmang In retObjSet
+                        ' Each disk is written as caption, size, "/", free space with no
+                        ' separator. For example, "C:100GB/40GB" comes from a Size of
+                        ' 107374182400. Disks after the first are joined with ", ".
+                        Dim Sizetty, Usedtty, FirstSize, FirstUsed As Object
+                        If tmp <> "" Then
+                            Sizetty = Osmang.Properties_.Item("Size", 0).Value.ToString
+                            ' A conversion failure is swallowed and leaves the raw byte string in
+                            ' place.
+                            Try
+                                If Int(Sizetty) > 0 Then
+                                    Sizetty = Math.Round(((Int(Sizetty) / 1024) / 1024)).ToString
+                                    If Int(Sizetty) >= 1000 Then
+                                        Sizetty = Math.Round(((Int(Sizetty) / 1024))).ToString & "GB"
+                                    Else
+                                        Sizetty = Sizetty & "MB"
+                                    End If
+                                End If
+                            Catch
+                            End Try
+                            Usedtty = Osmang.Properties_.Item("FreeSpace", 0).Value.ToString
+                            Try
+                                If Int(Usedtty) > 0 Then
+                                    Usedtty = Math.Round(((Int(Usedtty) / 1024) / 1024)).ToString
+                                    If Int(Usedtty) >= 1000 Then
+                                        Usedtty = Math.Round(((Int(Usedtty) / 1024))).ToString & "GB"
+                                    Else
+                                        Usedtty = Usedtty & "MB"
+                                    End If
+                                End If
+                            Catch
+                            End Try
+                            If Sizetty <> "" Or Usedtty <> "" Then
+                                tmp = tmp & ", " & Osmang.Properties_.Item("Caption", 0).Value.ToString & Sizetty & "/" & Usedtty
+                            Else
+                                tmp = tmp & ", " & Osmang.Properties_.Item("Caption", 0).Value.ToString
+                            End If
+                        Else
+                            FirstSize = Osmang.Properties_.Item("Size", 0).Value.ToString
+                            Try
+                                If Int(FirstSize) > 0 Then
+                                    FirstSize = Math.Round(((Int(FirstSize) / 1024) / 1024)).ToString
+                                    If Int(FirstSize) >= 1000 Then
+                                        FirstSize = Math.Round(((Int(FirstSize) / 1024))).ToString & "GB"
+                                    Else
+                                        FirstSize = FirstSize & "MB"
+                                    End If
+                                End If
+                            Catch
+                            End Try
+                            FirstUsed = Osmang.Properties_.Item("FreeSpace", 0).Value.ToString
+                            Try
+                                If Int(FirstUsed) > 0 Then
+                                    FirstUsed = Math.Round(((Int(FirstUsed) / 1024) / 1024)).ToString
+                                    If Int(FirstUsed) >= 1000 Then
+                                        FirstUsed = Math.Round(((Int(FirstUsed) / 1024))).ToString & "GB"
+                                    Else
+                                        FirstUsed = FirstUsed & "MB"
+                                    End If
+                                End If
+                            Catch
+                            End Try
+                            If FirstSize <> "" Or FirstUsed <> "" Then
+                                tmp = Osmang.Properties_.Item("Caption", 0).Value.ToString & FirstSize & "/" & FirstUsed
+                            Else
+                                tmp = Osmang.Properties_.Item("Caption", 0).Value.ToString
+                            End If
+                        End If
+                    Next
+                    LVI.SubItems.Add(tmp)
+                End If
+                If Win32(I) = "Win32_NetworkAdapter" Then
+                    For Each Osmang In retObjSet
+                        Try
+                            ' Only adapters whose NetConnectionID reads as an empty string are
+                            ' skipped. If reading it throws, the error is ignored and the adapter
+                            ' is still listed.
+                            If Win32(I) = "Win32_NetworkAdapter" And Osmang.Properties_.Item("NetConnectionID", 0).Value.ToString = "" Then Continue For
+                        Catch e As Exception
+                        End Try
+                        If tmp <> "" Then
+                            tmp = tmp & ", " & Osmang.Properties_.Item("Name", 0).Value.ToString.Trim & " (" & Osmang.Properties_.Item("MACAddress", 0).Value.ToString.Trim & ")"
+                        Else
+                            tmp = Osmang.Properties_.Item("Name", 0).Value.ToString.Trim & " (" & Osmang.Properties_.Item("MACAddress", 0).Value.ToString.Trim & ")"
+                        End If
+                    Next
+                    LVI.SubItems.Add(tmp)
+                End If
+                If Win32(I) = "Win32_VideoController" Then
+                    For Each Osmang In retObjSet
+                        If tmp <> "" Then
+                            tmp = tmp & ", " & Osmang.Properties_.Item("Caption", 0).Value.ToString
+                        Else
+                            tmp = Osmang.Properties_.Item("Caption", 0).Value.ToString
+                        End If
+                    Next
+                    LVI.SubItems.Add(tmp)
+                End If
+                If Win32(I) = "Win32_SoundDevice" Then
+                    For Each Osmang In retObjSet
+                        If tmp <> "" Then
+                            tmp = tmp & ", " & Osmang.Properties_.Item("Caption", 0).Value.ToString
+                        Else
+                            tmp = Osmang.Properties_.Item("Caption", 0).Value.ToString
+                        End If
+                    Next
+                    LVI.SubItems.Add(tmp)
+                End If
+                If Win32(I) = "Win32_Printer" Then
+                    For Each Osmang In retObjSet
+                        If tmp <> "" Then
+                            tmp = tmp & ", " & Osmang.Properties_.Item("Caption", 0).Value.ToString
+                        Else
+                            tmp = Osmang.Properties_.Item("Caption", 0).Value.ToString
+                        End If
+                    Next
+                    LVI.SubItems.Add(tmp)
+                End If
+            Next
+            Me.Update()
+            Prog_ListComputer.PerformStep()
+        Next
+        ' Export is offered only after every computer has been processed.
+        ExportToExcelToolStripMenuItem.Enabled = True
+        ExportToExcelToolStripMenuItem.Visible = True
+        Prog_ListComputer.Hide()
+    End Sub
+#End Region
+
+End Class

@@ -1,0 +1,81 @@
+Imports System.DirectoryServices
+Imports WbemScripting
+
+Partial Public Class SimpleAD
+    Inherits System.Windows.Forms.Form
+
+    Private Sub ComputerToolStripMenuItem2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComputerToolStripMenuItem2.MouseEnter
+        ' As the mouse hovers over the computer object in the menu, renew the WMI loop
+        ' Loop will find all network and USB connected printers.
+
+        ' *change the target of the query string to Win32_Printer
+        Dim qstring(0) As String
+        qstring(0) = "Win32_Printer"
+
+        ' Set up the query elements
+        Dim i As Integer
+
+        Dim q()() As String = New String()() {New String() {"Caption", "CSDVersion"}, New String() {"Caption"}, New String() {"TotalPhysicalMemory"}, New String() {"Caption", "Size", "FreeSpace"}, New String() {"Name", "AdapterType", "MACAddress"}, New String() {"Caption", "AdapterRAM", "VideoModeDescription"}}
+        Dim wbemObjectSet As SWbemObjectSet
+        Dim objWMIService As SWbemServices
+
+        ' Set up the desired properties to retreive from the query (temp = 1 row; objects to populate = the item selected)
+        Dim strClient As String
+        Dim objItem As SWbemObject
+        Dim oldCaption As Object
+
+        ' *For the computer selected in the listview
+        If (lstResults.SelectedItems.Count = 1) Then
+            ' Drop the previous machine's printers first, because this runs on every hover and
+            ' would otherwise keep adding duplicate entries.
+            ClearPrinterQueaToolStripMenuItem.DropDownItems.Clear()
+            strClient = lstResults.SelectedItems(0).Text.ToString()
+
+
+            '*see if you can connect to the WMI provider on the computers.
+            Try
+                ' If the machine cannot be reached over WMI, the entry is disabled and the submenu
+                ' stays empty.
+                objWMIService = GetObject("winmgmts:\\" + strClient)
+            Catch
+                ClearPrinterQueaToolStripMenuItem.Enabled = False
+                Exit Sub
+            End Try
+            ' i is never assigned, so it is 0 and this queries Win32_Printer. Flag 16 returns
+            ' results right away rather than waiting for the whole set.
+            wbemObjectSet = objWMIService.InstancesOf(qstring(i), 16)
+
+            oldCaption = ""
+            For Each objItem In wbemObjectSet
+
+                ' Check for different printing devices (network and USB)
+                If oldCaption <> "" Then
+                    ' Each printer's Caption is both the submenu text and, through clear_Click,
+                    ' the printer name passed on.
+                    ClearPrinterQueaToolStripMenuItem.DropDownItems.Add(objItem.Properties_.Item("Caption", 0).Value.ToString(), Nothing, AddressOf Me.clear_Click)
+                Else
+                    ClearPrinterQueaToolStripMenuItem.DropDownItems.Add(objItem.Properties_.Item("Caption", 0).Value.ToString(), Nothing, AddressOf Me.clear_Click)
+                End If
+
+                ClearPrinterQueaToolStripMenuItem.Enabled = True
+
+            Next
+
+            If lstResults.SelectedItems.Count = 0 Or lstResults.SelectedItems.Count >= 2 Then
+                ClearPrinterQueaToolStripMenuItem.Enabled = False
+            ElseIf lstResults.SelectedItems.Count = 1 Then
+                ClearPrinterQueaToolStripMenuItem.Enabled = True
+            End If
+
+        Else
+            ClearPrinterQueaToolStripMenuItem.Enabled = False
+        End If
+    End Sub
+
+    Private Sub clear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearPrinterQueaToolStripMenuItem.Click
+        ' For a clicked menu item, sender.ToString() gives its text, which is the printer caption.
+        clearprinter(lstResults.SelectedItems(0).Text, sender.ToString())
+    End Sub
+
+
+End Class
