@@ -60,6 +60,7 @@ Partial Public Class SimpleAD
 
         'Create Node for whole AD and search through it recursively
         ADTree = New TreeNode(domain)
+        ADTree.Tag = ldap
         TreeAD.Nodes.Add(ADTree)
 
         'updating and searching AD options
@@ -77,6 +78,7 @@ Partial Public Class SimpleAD
         End Try
 
         'expanding tree
+        hidepanels()
         PNLADResult.Show()
         ' Expanding only after searchou returns shows the complete tree at once.
         ADTree.ExpandAll()
@@ -94,7 +96,7 @@ Partial Public Class SimpleAD
             ' The list is cleared once here because findcomputers and findusers both add to it.
             lstResults.Items.Clear()
             Prog_ListComputer.Value = 0
-            ' The root node has no Tag, so the domain root is searched.
+            ' The domain node's Tag is the domain's DN, so a click on it lists the domain root.
             findcomputers(e.Node.Tag)
             findusers(e.Node.Tag)
         End If
@@ -164,7 +166,7 @@ Partial Public Class SimpleAD
 
         'depedent on logon, either login to ldap domain or authenticate
         If logonrequired = True Then
-            Dim domainstring = New String(("LDAP://" & domain).ToCharArray())
+            Dim domainstring = New String(("LDAP://" & domain & "/" & ldap).ToCharArray())
             Dim entries As New DirectoryServices.DirectoryEntry(domainstring, logon.tb_username.Text & "@" & domain, logon.tb_password.Text)
             Dim dSearch As DirectorySearcher
 
@@ -184,7 +186,7 @@ Partial Public Class SimpleAD
             Next
         Else
             'no auth
-            Dim domainstring = New String(("LDAP://" & domain).ToCharArray())
+            Dim domainstring = New String(("LDAP://" & domain & "/" & ldap).ToCharArray())
             Dim search As New DirectoryEntry(domainstring)
             Dim dSearch As DirectorySearcher
 

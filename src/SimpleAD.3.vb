@@ -98,7 +98,7 @@ Partial Public Class SimpleAD
             '   forwhat: Specifies what we are looking for
 
             Dim safewhat As String = If(forwhat, "").Replace("\", "\5c").Replace("*", "\2a").Replace("(", "\28").Replace(")", "\29").Replace(vbNullChar, "\00")
-            Dim ldapString As New String("LDAP://" + domain)    'Get the LDAP path to the domain
+            Dim ldapString As New String("LDAP://" + domain + "/" + ldap)    'Get the LDAP path to the domain
             Dim objEntry As New DirectoryServices.DirectoryEntry(ldapString)    'We create our entry point (aka it points to our domain)
             Dim mySearcher As New DirectoryServices.DirectorySearcher(objEntry) 'Create an object that will search for our items
             ' safewhat has \ * ( ) and NUL replaced by hex escapes, backslash first so the new

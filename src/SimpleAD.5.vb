@@ -95,8 +95,9 @@ Partial Public Class SimpleAD
         xlsSheet.Cells(1, 5).Value = "RAM"
         xlsSheet.Cells(1, 6).Value = "Local Disks"
         xlsSheet.Cells(1, 7).Value = "NIC"
-        xlsSheet.Cells(1, 8).Value = "Sound"
-        xlsSheet.Cells(1, 9).Value = "Printer"
+        xlsSheet.Cells(1, 8).Value = "Display"
+        xlsSheet.Cells(1, 9).Value = "Sound"
+        xlsSheet.Cells(1, 10).Value = "Printer"
 
         'loop through listview to get required information
         For i = 1 To lst_sysinfo.Items.Count
@@ -169,7 +170,7 @@ Partial Public Class SimpleAD
         PNLRemoteInfo.Show()
     End Sub
 
-    Private Sub ShowToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCancel.Click, Button3.Click, B_detailsCanc.Click
         hidepanels()
         PNLADResult.Show()
     End Sub
@@ -392,7 +393,7 @@ Partial Public Class SimpleAD
             Try
                 ' The c$ administrative share opens only for accounts with administrator rights on
                 ' the remote computer.
-                System.Diagnostics.Process.Start("explorer.exe ", "\\" & itm.text & "\c$")
+                System.Diagnostics.Process.Start("explorer.exe", "\\" & itm.text & "\c$")
             Catch
                 MsgBox("Problem openning remote drive", MsgBoxStyle.Critical)
             End Try

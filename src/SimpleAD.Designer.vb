@@ -611,7 +611,6 @@ Partial Class SimpleAD
         'UtilsToolStripMenuItem
         '
         Me.UtilsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SearchToolStripMenuItem})
-        Me.UtilsToolStripMenuItem.Enabled = False
         Me.UtilsToolStripMenuItem.Name = "UtilsToolStripMenuItem"
         Me.UtilsToolStripMenuItem.Size = New System.Drawing.Size(42, 20)
         Me.UtilsToolStripMenuItem.Text = "Utils"
