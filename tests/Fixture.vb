@@ -50,6 +50,9 @@ Public Module Fixture
             If f.GetType.Name = "MessageBoxForm" Then
                 Messages.Add(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
                 Press(f, "OK")
+            ElseIf TypeOf f Is Global.SimpleAD.logon AndAlso Not f.Enabled Then
+                Messages.Add("The logon dialog is disabled")
+                f.DialogResult = DialogResult.Cancel
             ElseIf TypeOf f Is Global.SimpleAD.logon Then
                 LogonsAnswered += 1
                 CType(f, Global.SimpleAD.logon).tb_username.Text = LogonUser

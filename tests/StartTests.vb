@@ -13,7 +13,7 @@ Public Class StartTests
                                     wizard.Button1.PerformClick()
                                     wizard.RBVNC.PerformClick()
                                     wizard.RBPYes.PerformClick()
-                                    wizard.RBlogonNo.PerformClick()
+                                    wizard.RBlogonYes.PerformClick()
                                     wizard.Button1.PerformClick()
                                 End Sub)
 
@@ -22,7 +22,8 @@ Public Class StartTests
             Assert.Equal("DC", SimpleAD.ini.INIRead(ini, "Domain-Setting", "Domain-Controller"))
             Assert.Equal("VNC", SimpleAD.ini.INIRead(ini, "Results Options", "Default Computer Click"))
             Assert.Equal("True", SimpleAD.ini.INIRead(ini, "Results Options", "Ping PC"))
-            Assert.Equal("False", SimpleAD.ini.INIRead(ini, "Settings", "Log On"))
+            Assert.Equal("True", SimpleAD.ini.INIRead(ini, "Settings", "Log On"))
+            Assert.Equal(1, Fixture.LogonsAnswered)
             Assert.Equal("simplead.test", form.TreeAD.Nodes(0).Text)
             Assert.Contains("Sales", form.TreeAD.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
             Assert.Empty(Fixture.Messages)
