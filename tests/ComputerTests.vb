@@ -15,13 +15,18 @@ Public Class ComputerTests
         Return Fixture.WmiLines(computer).Last(Function(l) l.StartsWith(name & "=")).Substring(name.Length + 1)
     End Function
 
+    ' System Info on PC1 and PC2, from the context menu; its rows by computer.
+    Private Shared Function SystemInfo(ByVal form As Global.SimpleAD.SimpleAD) As Dictionary(Of String, ListViewItem)
+        Fixture.SelectResults(form, "PC1", "PC2")
+        form.SystemInfoToolStripMenuItem.PerformClick()
+        Return form.lst_sysinfo.Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.Text)
+    End Function
+
     <Fact>
     Public Sub SystemInfoGivesARowPerComputer()
         Using form = StartOnSales()
-            Fixture.SelectResults(form, "PC1", "PC2")
-            form.SystemInfoToolStripMenuItem.PerformClick()
+            Dim rows = SystemInfo(form)
             Assert.True(form.PNLRemoteInfo.Visible)
-            Dim rows = form.lst_sysinfo.Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.Text)
             Assert.Equal(PC1Info, rows("PC1").SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text))
             Assert.Equal({"PC2", "Failed to Connect"}, rows("PC2").SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
             Assert.True(form.ExportToExcelToolStripMenuItem.Enabled)
@@ -31,9 +36,7 @@ Public Class ComputerTests
     <Fact>
     Public Sub ExportWritesTheCheckedRowsUnderTheirHeaders()
         Using form = StartOnSales()
-            Fixture.SelectResults(form, "PC1", "PC2")
-            form.SystemInfoToolStripMenuItem.PerformClick()
-            Dim rows = form.lst_sysinfo.Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.Text)
+            Dim rows = SystemInfo(form)
             For Each check As String In {"PC1", "PC2"}
                 rows("PC1").Checked = check = "PC1"
                 rows("PC2").Checked = check = "PC2"
