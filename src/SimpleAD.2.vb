@@ -123,7 +123,8 @@ Partial Public Class SimpleAD
 
             'pass search to tree
             If Not searchresult Is Nothing Then
-                For Each subresEnt In searchresult.FindAll
+                Dim results As SearchResultCollection = searchresult.FindAll
+                For Each subresEnt In results
                     ' Name is the relative name, e.g. "OU=Sales"; removing three characters strips
                     ' "OU=" or "CN=" and leaves "Sales".
                     subnewnode = New TreeNode(subresEnt.GetDirectoryEntry.Name.ToString.Remove(0, 3))
@@ -136,7 +137,9 @@ Partial Public Class SimpleAD
                     ' Depth-first: each child's subtree is built before the next sibling is read.
                     searchou(subresEnt.GetDirectoryEntry.Name.ToString & "," & ou, subnewnode)
                 Next
+                results.Dispose()
             End If
+            entries.Dispose()
         Else
             Dim domainstring = New String(("LDAP://" & domain & "/" & ou).ToCharArray())
             Dim search As New DirectoryEntry(domainstring)
@@ -149,7 +152,8 @@ Partial Public Class SimpleAD
 
             'pass search to tree
             If Not searchresult Is Nothing Then
-                For Each subresEnt In searchresult.FindAll
+                Dim results As SearchResultCollection = searchresult.FindAll
+                For Each subresEnt In results
                     subnewnode = New TreeNode(subresEnt.GetDirectoryEntry.Name.ToString.Remove(0, 3))
                     subnewnode.Tag = subresEnt.GetDirectoryEntry.Name.ToString & "," & ou
 
@@ -157,7 +161,9 @@ Partial Public Class SimpleAD
 
                     searchou(subresEnt.GetDirectoryEntry.Name.ToString & "," & ou, subnewnode)
                 Next
+                results.Dispose()
             End If
+            search.Dispose()
         End If
     End Sub
     Public Sub findgroups()
@@ -184,6 +190,8 @@ Partial Public Class SimpleAD
                     Me.chk_cgroups.Items.Add(rs.GetDirectoryEntry.Properties.Item("Name").Value.ToString)
                 End If
             Next
+            rss.Dispose()
+            entries.Dispose()
         Else
             'no auth
             Dim domainstring = New String(("LDAP://" & domain & "/" & ldap).ToCharArray())
@@ -201,6 +209,8 @@ Partial Public Class SimpleAD
                     Me.chk_cgroups.Items.Add(rs.GetDirectoryEntry.Properties.Item("Name").Value.ToString)
                 End If
             Next
+            rss.Dispose()
+            search.Dispose()
         End If
     End Sub
     Public Sub findcomputers(ByVal inwhatou As String)
@@ -235,9 +245,9 @@ Partial Public Class SimpleAD
                 'progress bar
                 Prog_ListComputer.Value = 0
                 Prog_ListComputer.Show()
-                ' Step is an Integer, so the quotient is rounded, e.g. 3 computers give 100 / 3 =
-                ' 33.
-                Prog_ListComputer.Step = 100 / searchresultlast.Count
+                ' One step a computer, so the bar is full at the last one, however many there are.
+                Prog_ListComputer.Maximum = searchresultlast.Count
+                Prog_ListComputer.Step = 1
             End If
 
             ' Repaints before the loop, because the pings below run on the UI thread and block
@@ -276,6 +286,7 @@ Partial Public Class SimpleAD
             Next
 
             'help leak and dispose programatically
+            searchresultlast.Dispose()
             entries.Dispose()
             entries.Close()
             Prog_ListComputer.Hide()
@@ -310,7 +321,8 @@ Partial Public Class SimpleAD
                 ' progress bar
                 Prog_ListComputer.Value = 0
                 Prog_ListComputer.Show()
-                Prog_ListComputer.Step = 100 / searchresultlast.Count
+                Prog_ListComputer.Maximum = searchresultlast.Count
+                Prog_ListComputer.Step = 1
             End If
             Me.Update()
 
@@ -343,6 +355,7 @@ Partial Public Class SimpleAD
 
             Next
 
+            searchresultlast.Dispose()
             search.Dispose()
             search.Close()
             Prog_ListComputer.Hide()

@@ -20,7 +20,8 @@ Partial Public Class SimpleAD
             ' OneLevel limits results to direct children of the OU, which is why each item's path
             ' can be built as the entry's own name plus "," plus inwhatou.
             mySearcher.SearchScope = DirectoryServices.SearchScope.OneLevel  'For one level only
-            For Each objResult As DirectoryServices.SearchResult In mySearcher.FindAll()  'For everything the search found
+            Dim results As DirectoryServices.SearchResultCollection = mySearcher.FindAll()
+            For Each objResult As DirectoryServices.SearchResult In results  'For everything the search found
                 If Not (mySearcher Is Nothing) Then
                     ' Entries whose name contains "$" are left out of the list.
                     If objResult.GetDirectoryEntry().Name.ToString.IndexOf("$") = -1 Then  'If not temp computer account
@@ -42,6 +43,7 @@ Partial Public Class SimpleAD
                     End If
                 End If
             Next
+            results.Dispose()
             objEntry.Dispose()  'Release the connection
             objEntry.Close()
 
@@ -54,7 +56,8 @@ Partial Public Class SimpleAD
             Dim mySearcher As New DirectoryServices.DirectorySearcher(objEntry)
             mySearcher.Filter = "(objectCategory=Person)"
             mySearcher.SearchScope = DirectoryServices.SearchScope.OneLevel
-            For Each objResult As DirectoryServices.SearchResult In mySearcher.FindAll()
+            Dim results As DirectoryServices.SearchResultCollection = mySearcher.FindAll()
+            For Each objResult As DirectoryServices.SearchResult In results
                 If Not (mySearcher Is Nothing) Then
                     If objResult.GetDirectoryEntry().Name.ToString.IndexOf("$") = -1 Then   'If a normal computer or user account (not temp)
                         If objResult.GetDirectoryEntry().Properties("userAccountControl").Value And 2 Then  'If disabled account
@@ -68,6 +71,7 @@ Partial Public Class SimpleAD
                     End If
                 End If
             Next
+            results.Dispose()
             objEntry.Dispose()
             objEntry.Close()
         End If
@@ -119,6 +123,7 @@ Partial Public Class SimpleAD
                     lstsr.Items(lstsr.Items.Count - 1).Tag = "user"    'Add a tag that we can check on
                 End If
             Next    'Iterate through all the results
+            foundresults.Dispose()
 
             ' The same searcher is reused with only the filter changed, so the search root and the
             ' default subtree scope still cover the whole domain.
@@ -134,6 +139,7 @@ Partial Public Class SimpleAD
                     'Give it a tag so we can identify it as a computer later when we add rightclick menus
                 End If
             Next
+            foundresults.Dispose()
 
             objEntry.Dispose()
             objEntry.Close()

@@ -38,9 +38,9 @@ Partial Public Class SimpleAD
         If toStart.Length <> 0 Then
             Prog_ListComputer.Value = 0
             Prog_ListComputer.Show()
-            ' Step is an Integer, so the quotient is rounded. For example, 4 computers give 25 per
-            ' step, while 3 give 33 and the bar stops at 99.
-            Prog_ListComputer.Step = 100 / toStart.Length
+            ' One step a computer, so the bar is full at the last one, however many there are.
+            Prog_ListComputer.Maximum = toStart.Length
+            Prog_ListComputer.Step = 1
         End If
         Prog_ListComputer.Show()
         ' The loop runs on the UI thread, so the form is repainted by hand here and after each

@@ -84,65 +84,67 @@ Partial Public Class SimpleAD
         End Try
         'add a workbook then a worksheet
         xlsBook = xlsApp.Workbooks.Add()
-        ' Excel collections are 1-based, so this is the first sheet of the new workbook.
-        xlsSheet = xlsBook.Worksheets(1)
-
-        'add header row
-        xlsSheet.Cells(1, 1).Value = "Computer Name"
-        xlsSheet.Cells(1, 2).Value = "OS"
-        xlsSheet.Cells(1, 3).Value = "Service Pack"
-        xlsSheet.Cells(1, 4).Value = "CPU"
-        xlsSheet.Cells(1, 5).Value = "RAM"
-        xlsSheet.Cells(1, 6).Value = "Local Disks"
-        xlsSheet.Cells(1, 7).Value = "NIC"
-        xlsSheet.Cells(1, 8).Value = "Display"
-        xlsSheet.Cells(1, 9).Value = "Sound"
-        xlsSheet.Cells(1, 10).Value = "Printer"
-
-        'loop through listview to get required information
-        For i = 1 To lst_sysinfo.Items.Count
-            If lst_sysinfo.Items(i - 1).Checked = True Then
-                ' Checked items are packed into consecutive sheet rows. For example, if item 2 is
-                ' unchecked, diff is 1 and item 3 goes to row 3 (3 + 1 - 1) instead of row 4.
-                xlsSheet.Cells(i + 1 - diff, 1).Value = lst_sysinfo.Items(i - 1).Text.ToString
-                'tests to see if host was connected
-                If lst_sysinfo.Items(i - 1).SubItems(1).Text.ToString = "Failed to Connect" Then
-                    xlsSheet.Cells(i + 1 - diff, 2).Value = "Failed to Connect"
-                    ' A failed host still takes a row, so diff is left alone and only the name and
-                    ' status columns are written.
-                    Continue For
-                End If
-                'add the rest of the columns
-                For c = 1 To 9
-                    ' Subitem c goes to column c + 1, which keeps column 1 for the name. Each
-                    ' checked item needs subitems up to index 9.
-                    xlsSheet.Cells(i + 1 - diff, c + 1).Value = lst_sysinfo.Items(i - 1).SubItems(c).Text.ToString
-                Next
-
-            Else
-                'add 1 to difference counter, this is used when a line was skipped, or the row number needs to be adjusted
-                'for example if line 3 is not generated, line 3 should output as line 4 as line 2 already occupies line 2.
-                diff = diff + 1
-
-            End If
-
-
-        Next
-
-        'resize the columns so all data is shown
-        xlsSheet.Cells.EntireColumn.AutoFit()
-
         Try
+            ' Excel collections are 1-based, so this is the first sheet of the new workbook.
+            xlsSheet = xlsBook.Worksheets(1)
+
+            'add header row
+            xlsSheet.Cells(1, 1).Value = "Computer Name"
+            xlsSheet.Cells(1, 2).Value = "OS"
+            xlsSheet.Cells(1, 3).Value = "Service Pack"
+            xlsSheet.Cells(1, 4).Value = "CPU"
+            xlsSheet.Cells(1, 5).Value = "RAM"
+            xlsSheet.Cells(1, 6).Value = "Local Disks"
+            xlsSheet.Cells(1, 7).Value = "NIC"
+            xlsSheet.Cells(1, 8).Value = "Display"
+            xlsSheet.Cells(1, 9).Value = "Sound"
+            xlsSheet.Cells(1, 10).Value = "Printer"
+
+            'loop through listview to get required information
+            For i = 1 To lst_sysinfo.Items.Count
+                If lst_sysinfo.Items(i - 1).Checked = True Then
+                    ' Checked items are packed into consecutive sheet rows. For example, if item 2 is
+                    ' unchecked, diff is 1 and item 3 goes to row 3 (3 + 1 - 1) instead of row 4.
+                    xlsSheet.Cells(i + 1 - diff, 1).Value = lst_sysinfo.Items(i - 1).Text.ToString
+                    'tests to see if host was connected
+                    If lst_sysinfo.Items(i - 1).SubItems(1).Text.ToString = "Failed to Connect" Then
+                        xlsSheet.Cells(i + 1 - diff, 2).Value = "Failed to Connect"
+                        ' A failed host still takes a row, so diff is left alone and only the name and
+                        ' status columns are written.
+                        Continue For
+                    End If
+                    'add the rest of the columns
+                    For c = 1 To 9
+                        ' Subitem c goes to column c + 1, which keeps column 1 for the name. Each
+                        ' checked item needs subitems up to index 9.
+                        xlsSheet.Cells(i + 1 - diff, c + 1).Value = lst_sysinfo.Items(i - 1).SubItems(c).Text.ToString
+                    Next
+
+                Else
+                    'add 1 to difference counter, this is used when a line was skipped, or the row number needs to be adjusted
+                    'for example if line 3 is not generated, line 3 should output as line 4 as line 2 already occupies line 2.
+                    diff = diff + 1
+
+                End If
+
+
+            Next
+
+            'resize the columns so all data is shown
+            xlsSheet.Cells.EntireColumn.AutoFit()
+
             'present a save dialog to allow user to save the file
             FD_sysinfo.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
 
 
-            FD_sysinfo.ShowDialog()
-            ' With alerts off, SaveAs replaces an existing file without Excel asking first.
-            xlsApp.DisplayAlerts = False
+            ' Cancel saves nothing; Excel is closed all the same.
+            If FD_sysinfo.ShowDialog() = DialogResult.OK Then
+                ' With alerts off, SaveAs replaces an existing file without Excel asking first.
+                xlsApp.DisplayAlerts = False
 
-            'save the file to user entered location and name
-            xlsSheet.SaveAs(FD_sysinfo.FileName)
+                'save the file to user entered location and name
+                xlsSheet.SaveAs(FD_sysinfo.FileName)
+            End If
 
             'close excel application
             xlsBook.Close()
@@ -227,13 +229,19 @@ Partial Public Class SimpleAD
         fname = txt_cfname.Text
         lname = txt_csname.Text
 
+        ' Both names are needed, for the user's name and for the Substring(0, 1) below.
+        If fname = "" Or lname = "" Then
+            MsgBox("Please Fill In All Fields", MsgBoxStyle.Exclamation, "Simple AD: Create User")
+            Exit Sub
+        End If
+
         'hide panels, add possible usernames, and find groups
         hidepanels()
         cb_cusername.Items.Add(fname & lname)
         cb_cusername.Items.Add(fname & "." & lname)
         cb_cusername.Items.Add(lname & fname)
-        ' Both names must be non-empty, or Substring(0, 1) throws. For first name Ann and last
-        ' name Lee the suggestions are AnnLee, Ann.Lee, LeeAnn, ALee and AnnL.
+        ' For first name Ann and last name Lee the suggestions are AnnLee, Ann.Lee, LeeAnn, ALee
+        ' and AnnL.
         cb_cusername.Items.Add(fname.Substring(0, 1) & lname)
         cb_cusername.Items.Add(fname & lname.Substring(0, 1))
         findgroups()
@@ -373,14 +381,21 @@ Partial Public Class SimpleAD
         Dim password As String
         'get username and password to be used in auto logon
         username = InputBox("Enter Username you wish to use", "SimpleAD : Auto Logon")
+        ' Cancel gives an empty name, and no computer is changed or restarted.
+        If username = "" Then Exit Sub
         password = InputBox("Enter Password you wish to use", "SimpleAD : Auto Logon")
 
         'send selected computers to have autlogon configured
         For Each itm In lstResults.SelectedItems
-            ' The same username and password from the two prompts go to every selected computer.
-            autoLogon(itm.Text, username, password)
-            'log off computer
-            logoff(itm.Text, 6)
+            Try
+                ' The same username and password from the two prompts go to every selected computer.
+                autoLogon(itm.Text, username, password)
+                'log off computer
+                logoff(itm.Text, 6)
+            Catch
+                ' A computer that can't be reached is reported and the loop moves on.
+                MsgBox("Connect to " & itm.Text & " failed", MsgBoxStyle.Information)
+            End Try
 
         Next
     End Sub
@@ -406,34 +421,39 @@ Partial Public Class SimpleAD
 
         'loop through to firts get the alue of the previous pc and domain
         For Each itm In lstResults.SelectedItems
-            strvalue = ""
-            reg = GetObject("winmgmts:{impersonationLevel=impersonate}!\\" & itm.text & "\root\default:StdRegProv")
+            Try
+                strvalue = ""
+                reg = GetObject("winmgmts:{impersonationLevel=impersonate}!\\" & itm.text & "\root\default:StdRegProv")
 
 
-            regloc = "SYSTEM\CurrentControlSet\Control\ComputerName\ComputerName"
-            ' -2147483646 is &H80000002, HKEY_LOCAL_MACHINE for StdRegProv.
-            reg.GetStringValue(-2147483646, regloc, "ComputerName", strvalue)
+                regloc = "SYSTEM\CurrentControlSet\Control\ComputerName\ComputerName"
+                ' -2147483646 is &H80000002, HKEY_LOCAL_MACHINE for StdRegProv.
+                reg.GetStringValue(-2147483646, regloc, "ComputerName", strvalue)
 
 
-            regloc = "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon"
-            reg.SetStringValue(-2147483646, regloc, "AutoAdminLogon", "")
+                regloc = "SOFTWARE\Microsoft\Windows NT\CurrentVersion\Winlogon"
+                reg.SetStringValue(-2147483646, regloc, "AutoAdminLogon", "")
 
-            reg.SetStringValue(-2147483646, regloc, "DefaultUserName", "")
+                reg.SetStringValue(-2147483646, regloc, "DefaultUserName", "")
 
 
-            ' Only the first label of the domain is written, for example "corp.example.com" gives
-            ' "corp". domain must be set before this runs.
-            reg.SetStringValue(-2147483646, regloc, "DefaultDomainName", domain.Split(".")(0))
+                ' Only the first label of the domain is written, for example "corp.example.com" gives
+                ' "corp". domain must be set before this runs.
+                reg.SetStringValue(-2147483646, regloc, "DefaultDomainName", domain.Split(".")(0))
 
-            reg.SetStringValue(-2147483646, regloc, "DefaultPassword", "")
+                reg.SetStringValue(-2147483646, regloc, "DefaultPassword", "")
 
-            regloc = "SOFTWARE\Microsoft\Windows\CurrentVersion\policies\system"
+                regloc = "SOFTWARE\Microsoft\Windows\CurrentVersion\policies\system"
 
-            reg.SetStringValue(-2147483646, regloc, "legalnoticecaption", "")
+                reg.SetStringValue(-2147483646, regloc, "legalnoticecaption", "")
 
-            reg.SetStringValue(-2147483646, regloc, "legalnoticetext", "")
-            ' A forced reboot makes the cleared logon settings take effect.
-            logoff(itm.Text, 6)
+                reg.SetStringValue(-2147483646, regloc, "legalnoticetext", "")
+                ' A forced reboot makes the cleared logon settings take effect.
+                logoff(itm.Text, 6)
+            Catch
+                ' A computer that can't be reached is reported and the loop moves on.
+                MsgBox("Connect to " & itm.Text & " failed", MsgBoxStyle.Information)
+            End Try
         Next
     End Sub
 

@@ -64,7 +64,8 @@ Partial Public Class SimpleAD
             If lstResults.SelectedItems.Count = 0 Or lstResults.SelectedItems.Count >= 2 Then
                 ClearPrinterQueaToolStripMenuItem.Enabled = False
             ElseIf lstResults.SelectedItems.Count = 1 Then
-                ClearPrinterQueaToolStripMenuItem.Enabled = True
+                ' A computer with no printers leaves the submenu empty, and the entry disabled.
+                ClearPrinterQueaToolStripMenuItem.Enabled = ClearPrinterQueaToolStripMenuItem.DropDownItems.Count > 0
             End If
 
         Else
@@ -72,8 +73,9 @@ Partial Public Class SimpleAD
         End If
     End Sub
 
-    Private Sub clear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearPrinterQueaToolStripMenuItem.Click
-        ' For a clicked menu item, sender.ToString() gives its text, which is the printer caption.
+    Private Sub clear_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' Only the printers' submenu items call this, so sender.ToString() gives the clicked item's text,
+        ' which is the printer caption.
         clearprinter(lstResults.SelectedItems(0).Text, sender.ToString())
     End Sub
 

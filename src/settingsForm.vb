@@ -31,8 +31,10 @@ Public Class settingsForm
             domain = computerName.Substring(computerName.IndexOf(".") + 1)
             Try
                 ' A dnsHostName of "dc01.corp.local" gives "DC01". Any failure, such as no
-                ' reachable domain, leaves servername unset.
-                servername = (New DirectoryEntry("LDAP://RootDSE")).Properties("dnsHostName")(0).ToString.Split("."c)(0).ToUpper
+                ' reachable domain, leaves domaincontroller unset.
+                Using rootDse As New DirectoryEntry("LDAP://RootDSE")
+                    domaincontroller = rootDse.Properties("dnsHostName")(0).ToString.Split("."c)(0).ToUpper
+                End Using
             Catch
             End Try
         End If
@@ -108,13 +110,15 @@ Public Class settingsForm
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If Button1.Text = "Save" Then
-            If TB_domain.Text = "" Or TB_domcont.Text = "" Then
+            ' SimpleAD reads Ping PC and Log On as Booleans at every start, so one button of each
+            ' of those pairs must be checked.
+            If TB_domain.Text = "" Or TB_domcont.Text = "" Or Not (RBPYes.Checked Or RBPno.Checked) Or Not (RBlogonYes.Checked Or RBlogonNo.Checked) Then
                 MsgBox("Please Fill In All Fields", MsgBoxStyle.Exclamation, "Easy AD: Settings")
             Else
                 INIWrite(iniPath, "Domain-Setting", "Domain-Name", TB_domain.Text)
                 INIWrite(iniPath, "Domain-Setting", "Domain-Controller", TB_domcont.Text)
-                ' If neither button of a pair is checked, nothing is written, and any earlier
-                ' value stays in the file.
+                ' If neither RDP nor VNC is checked, nothing is written, and any earlier value
+                ' stays in the file.
                 If RBRDP.Checked Then INIWrite(iniPath, "Results Options", "Default Computer Click", "RDP")
                 If RBVNC.Checked Then
                     INIWrite(iniPath, "Results Options", "Default Computer Click", "VNC")

@@ -9,6 +9,8 @@ BASE='DC=simplead,DC=test'
 H=(-H "$DIR/private/sam.ldb")
 
 grep -q ' simplead.test$' /etc/hosts || echo '127.0.0.1 simplead.test' >> /etc/hosts
+# A computer of a domain reaches LDAP://RootDSE on a controller of its own; Mono takes RootDSE for a server's name.
+grep -q ' RootDSE$' /etc/hosts || echo '127.0.0.1 RootDSE' >> /etc/hosts
 
 if [ ! -f "$DIR/private/sam.ldb" ]; then
     rm -rf "$DIR" && mkdir -p "$DIR"

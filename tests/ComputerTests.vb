@@ -62,6 +62,13 @@ Public Class ComputerTests
                     Assert.Equal("PC2" & vbTab & "Failed to Connect", lines(1))
                 End If
             Next
+
+            ' Cancel in the save dialog saves nothing over the last file.
+            Dim last As String = form.FD_sysinfo.FileName
+            rows("PC1").Checked = True
+            Fixture.Dialogs.Enqueue(Sub(dialog) Fixture.Press(dialog, "Cancel"))
+            form.ExportToExcelToolStripMenuItem.PerformClick()
+            Assert.Equal({"PC2" & vbTab & "Failed to Connect"}, IO.File.ReadAllLines(last).Skip(1))
         End Using
     End Sub
 
@@ -90,6 +97,14 @@ Public Class ComputerTests
         Const notice As String = "80000002\SOFTWARE\Microsoft\Windows\CurrentVersion\policies\system\"
         Using form = StartOnSales()
             Fixture.SelectResults(form, "PC1")
+            ' Cancel at the user name sets nothing and restarts nothing.
+            Dim untouched As String() = Fixture.WmiLines("PC1")
+            Fixture.Dialogs.Enqueue(Sub(box) Fixture.Press(box, "Cancel"))
+            Fixture.Dialogs.Enqueue(Sub(box) Fixture.Press(box, "Cancel"))
+            form.TurnOnToolStripMenuItem.PerformClick()
+            Fixture.Dialogs.Clear()
+            Assert.Equal(untouched, Fixture.WmiLines("PC1"))
+
             Fixture.TypeIn("desk", "Desk-Passw0rd")
             form.TurnOnToolStripMenuItem.PerformClick()
             Assert.Equal({"1", "desk", "simplead", "Desk-Passw0rd", "", "", "6"},
@@ -103,6 +118,12 @@ Public Class ComputerTests
             Assert.Equal({"", "", "simplead", "", "6"},
                          {Value("PC1", winlogon & "AutoAdminLogon"), Value("PC1", winlogon & "DefaultUserName"), Value("PC1", winlogon & "DefaultDomainName"),
                           Value("PC1", winlogon & "DefaultPassword"), Value("PC1", "Win32Shutdown")})
+
+            Fixture.SelectResults(form, "PC2")
+            form.TurnOffToolStripMenuItem.PerformClick()
+            Fixture.TypeIn("desk", "Desk-Passw0rd")
+            form.TurnOnToolStripMenuItem.PerformClick()
+            Assert.Equal({"Connect to PC2 failed", "Connect to PC2 failed"}, Fixture.Messages)
         End Using
     End Sub
 

@@ -31,15 +31,19 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub SettingsWithAnEmptyDomainAreNotSaved()
+    Public Sub SettingsFindTheControllerAndAreNotSavedIncomplete()
         Fixture.Reset()
         Using wizard As New settingsForm(False)
             wizard.Show()
+            ' The stand-in domain answers LDAP://RootDSE with its controller, dc.simplead.test.
+            Assert.Equal("DC", wizard.TB_domcont.Text)
             wizard.TB_domain.Text = ""
-            wizard.TB_domcont.Text = "DC"
             wizard.Button1.PerformClick()
             wizard.Button1.PerformClick()
-            Assert.Equal({"Please Fill In All Fields"}, Fixture.Messages)
+            ' No button of the Ping or Log On pair is chosen.
+            wizard.TB_domain.Text = "simplead.test"
+            wizard.Button1.PerformClick()
+            Assert.Equal({"Please Fill In All Fields", "Please Fill In All Fields"}, Fixture.Messages)
             Assert.False(IO.File.Exists(settingsForm.iniPath))
         End Using
     End Sub

@@ -97,6 +97,11 @@ Public Class UserTests
             Try
                 Fixture.ClickNode(form, "Sales")
                 form.AddToolStripMenuItem1.PerformClick()
+                form.txt_csname.Text = "Diaz"
+                form.BtnAdd.PerformClick()
+                Assert.Equal({"Please Fill In All Fields"}, Fixture.Messages)
+                Assert.True(form.PNLCreateUser.Visible)
+                Fixture.Messages.Clear()
                 form.txt_cfname.Text = "Cara"
                 form.txt_csname.Text = "Diaz"
                 form.BtnAdd.PerformClick()
