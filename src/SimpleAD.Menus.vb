@@ -105,9 +105,9 @@ Partial Public Class SimpleAD
                 If lst_sysinfo.Items(i - 1).Checked = True Then
                     ' Checked items are packed into consecutive sheet rows. For example, if item 2 is
                     ' unchecked, diff is 1 and item 3 goes to row 3 (3 + 1 - 1) instead of row 4.
-                    xlsSheet.Cells(i + 1 - diff, 1).Value = lst_sysinfo.Items(i - 1).Text.ToString
+                    xlsSheet.Cells(i + 1 - diff, 1).Value = lst_sysinfo.Items(i - 1).Text
                     'tests to see if host was connected
-                    If lst_sysinfo.Items(i - 1).SubItems(1).Text.ToString = "Failed to Connect" Then
+                    If lst_sysinfo.Items(i - 1).SubItems(1).Text = "Failed to Connect" Then
                         xlsSheet.Cells(i + 1 - diff, 2).Value = "Failed to Connect"
                         ' A failed host still takes a row, so diff is left alone and only the name and
                         ' status columns are written.
@@ -117,7 +117,7 @@ Partial Public Class SimpleAD
                     For c = 1 To 9
                         ' Subitem c goes to column c + 1, which keeps column 1 for the name. Each
                         ' checked item needs subitems up to index 9.
-                        xlsSheet.Cells(i + 1 - diff, c + 1).Value = lst_sysinfo.Items(i - 1).SubItems(c).Text.ToString
+                        xlsSheet.Cells(i + 1 - diff, c + 1).Value = lst_sysinfo.Items(i - 1).SubItems(c).Text
                     Next
 
                 Else

@@ -29,7 +29,7 @@ Partial Public Class SimpleAD
             ' Drop the previous machine's printers first, because this runs on every hover and
             ' would otherwise keep adding duplicate entries.
             ClearPrinterQueaToolStripMenuItem.DropDownItems.Clear()
-            strClient = lstResults.SelectedItems(0).Text.ToString()
+            strClient = lstResults.SelectedItems(0).Text
 
 
             '*see if you can connect to the WMI provider on the computers.

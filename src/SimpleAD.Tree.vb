@@ -107,7 +107,7 @@ Partial Public Class SimpleAD
         'define search options with or without credentials depending on what is required
         If logonrequired = True Then
 
-            Dim domainstring = New String(("LDAP://" & domain & "/" & ou).ToCharArray())
+            Dim domainstring = "LDAP://" & domain & "/" & ou
             ' The user name is sent as user@domain together with the password typed into the logon
             ' form.
             Dim entries As New DirectoryServices.DirectoryEntry(domainstring, logon.tb_username.Text & "@" & domain, logon.tb_password.Text)
@@ -127,21 +127,21 @@ Partial Public Class SimpleAD
                 For Each subresEnt In results
                     ' Name is the relative name, e.g. "OU=Sales"; removing three characters strips
                     ' "OU=" or "CN=" and leaves "Sales".
-                    subnewnode = New TreeNode(subresEnt.GetDirectoryEntry.Name.ToString.Remove(0, 3))
+                    subnewnode = New TreeNode(subresEnt.GetDirectoryEntry.Name.Remove(0, 3))
                     ' The Tag is the child's path below the domain, e.g.
                     ' "OU=Sales,DC=corp,DC=local".
-                    subnewnode.Tag = subresEnt.GetDirectoryEntry.Name.ToString & "," & ou
+                    subnewnode.Tag = subresEnt.GetDirectoryEntry.Name & "," & ou
 
                     lastou.Nodes.Add(subnewnode)
 
                     ' Depth-first: each child's subtree is built before the next sibling is read.
-                    searchou(subresEnt.GetDirectoryEntry.Name.ToString & "," & ou, subnewnode)
+                    searchou(subresEnt.GetDirectoryEntry.Name & "," & ou, subnewnode)
                 Next
                 results.Dispose()
             End If
             entries.Dispose()
         Else
-            Dim domainstring = New String(("LDAP://" & domain & "/" & ou).ToCharArray())
+            Dim domainstring = "LDAP://" & domain & "/" & ou
             Dim search As New DirectoryEntry(domainstring)
             Dim searchresult As DirectorySearcher
 
@@ -154,12 +154,12 @@ Partial Public Class SimpleAD
             If Not searchresult Is Nothing Then
                 Dim results As SearchResultCollection = searchresult.FindAll
                 For Each subresEnt In results
-                    subnewnode = New TreeNode(subresEnt.GetDirectoryEntry.Name.ToString.Remove(0, 3))
-                    subnewnode.Tag = subresEnt.GetDirectoryEntry.Name.ToString & "," & ou
+                    subnewnode = New TreeNode(subresEnt.GetDirectoryEntry.Name.Remove(0, 3))
+                    subnewnode.Tag = subresEnt.GetDirectoryEntry.Name & "," & ou
 
                     lastou.Nodes.Add(subnewnode)
 
-                    searchou(subresEnt.GetDirectoryEntry.Name.ToString & "," & ou, subnewnode)
+                    searchou(subresEnt.GetDirectoryEntry.Name & "," & ou, subnewnode)
                 Next
                 results.Dispose()
             End If
@@ -172,7 +172,7 @@ Partial Public Class SimpleAD
 
         'depedent on logon, either login to ldap domain or authenticate
         If logonrequired = True Then
-            Dim domainstring = New String(("LDAP://" & domain & "/" & ldap).ToCharArray())
+            Dim domainstring = "LDAP://" & domain & "/" & ldap
             Dim entries As New DirectoryServices.DirectoryEntry(domainstring, logon.tb_username.Text & "@" & domain, logon.tb_password.Text)
             Dim dSearch As DirectorySearcher
 
@@ -194,7 +194,7 @@ Partial Public Class SimpleAD
             entries.Dispose()
         Else
             'no auth
-            Dim domainstring = New String(("LDAP://" & domain & "/" & ldap).ToCharArray())
+            Dim domainstring = "LDAP://" & domain & "/" & ldap
             Dim search As New DirectoryEntry(domainstring)
             Dim dSearch As DirectorySearcher
 
@@ -220,7 +220,7 @@ Partial Public Class SimpleAD
             Dim computer As Object
             ' An empty path, as for the domain root, leaves a trailing slash that is trimmed
             ' below.
-            Dim domainstring As String = New String(("LDAP://" & domain & "/" & inwhatou).ToCharArray())
+            Dim domainstring As String = "LDAP://" & domain & "/" & inwhatou
             Dim searchresultlast As SearchResultCollection
 
             'is this in the base of the domain
@@ -261,19 +261,19 @@ Partial Public Class SimpleAD
                     'if pingging determine if compputer is online or not with a subroutine and add tag
                     If pingpc = True Then
                         ' Removing "CN=" leaves the computer's name, which is passed to Ping.
-                        If Ping(computer.getDirectoryEnTry.Name.ToString.Remove(0, 3)) = True Then
+                        If Ping(computer.GetDirectoryEntry.Name.Remove(0, 3)) = True Then
                             ' The key is the computer's full LDAP path, the text its name, and
                             ' image 0 marks a ping reply.
-                            Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.getDirectoryEntry.Name.ToString & "," & inwhatou), computer.getDirectoryEnTry.Name.ToString.Remove(0, 3), 0)
+                            Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.GetDirectoryEntry.Name & "," & inwhatou), computer.GetDirectoryEntry.Name.Remove(0, 3), 0)
                         Else
-                            Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.getDirectoryEntry.Name.ToString & "," & inwhatou), computer.getDirectoryEnTry.Name.ToString.Remove(0, 3), 1)
+                            Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.GetDirectoryEntry.Name & "," & inwhatou), computer.GetDirectoryEntry.Name.Remove(0, 3), 1)
                         End If
                         ' Marks the row as a computer, since findusers adds to the same list
                         ' straight after.
                         lstResults.Items(lstResults.Items.Count - 1).Tag = "computer"
                     Else
                         'add without ping and check against domain server
-                        Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.getDirectoryEntry.Name.ToString & "," & inwhatou), computer.getDirectoryEnTry.Name.ToString.Remove(0, 3), 1)
+                        Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.GetDirectoryEntry.Name & "," & inwhatou), computer.GetDirectoryEntry.Name.Remove(0, 3), 1)
                         lstResults.Items(lstResults.Items.Count - 1).Tag = "computer"
                     End If
 
@@ -295,7 +295,7 @@ Partial Public Class SimpleAD
             'no auth required
 
             Dim computer As Object
-            Dim domainstring As String = New String(("LDAP://" & domain & "/" & inwhatou).ToCharArray())
+            Dim domainstring As String = "LDAP://" & domain & "/" & inwhatou
 
             Dim searchresultlast As SearchResultCollection
 
@@ -332,16 +332,16 @@ Partial Public Class SimpleAD
 
                     'ping
                     If pingpc = True Then
-                        If Ping(computer.getDirectoryEnTry.Name.ToString.Remove(0, 3)) = True Then
-                            Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.getDirectoryEntry.Name.ToString & "," & inwhatou), computer.getDirectoryEnTry.Name.ToString.Remove(0, 3), 0)
+                        If Ping(computer.GetDirectoryEntry.Name.Remove(0, 3)) = True Then
+                            Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.GetDirectoryEntry.Name & "," & inwhatou), computer.GetDirectoryEntry.Name.Remove(0, 3), 0)
                         Else
-                            Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.getDirectoryEntry.Name.ToString & "," & inwhatou), computer.getDirectoryEnTry.Name.ToString.Remove(0, 3), 1)
+                            Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.GetDirectoryEntry.Name & "," & inwhatou), computer.GetDirectoryEntry.Name.Remove(0, 3), 1)
                         End If
                         lstResults.Items(lstResults.Items.Count - 1).Tag = "computer"
 
                         'no ping
                     Else
-                        Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.getDirectoryEntry.Name.ToString & "," & inwhatou), computer.getDirectoryEnTry.Name.ToString.Remove(0, 3), 1)
+                        Me.lstResults.Items.Add(("LDAP://" & domain & "/" & computer.GetDirectoryEntry.Name & "," & inwhatou), computer.GetDirectoryEntry.Name.Remove(0, 3), 1)
                         lstResults.Items(lstResults.Items.Count - 1).Tag = "computer"
                     End If
 

@@ -8,7 +8,7 @@ Partial Public Class SimpleAD
         If logonrequired = True Then
             'If we had to use a domain\user to connect to Active Directory
             'This way of connecting takes longer because we have to check credentials
-            Dim ldapString As New String("LDAP://" + domain + "/" + inwhatou)  'We specify the LDAP path to the OU
+            Dim ldapString As String = "LDAP://" + domain + "/" + inwhatou  'We specify the LDAP path to the OU
             If inwhatou = Nothing Then  'If we call this routine without a parameter then we try to connect to the domain
                 ldapString = ldapString.TrimEnd("/")
             End If
@@ -24,17 +24,17 @@ Partial Public Class SimpleAD
             For Each objResult As DirectoryServices.SearchResult In results  'For everything the search found
                 If Not (mySearcher Is Nothing) Then
                     ' Entries whose name contains "$" are left out of the list.
-                    If objResult.GetDirectoryEntry().Name.ToString.IndexOf("$") = -1 Then  'If not temp computer account
+                    If objResult.GetDirectoryEntry().Name.IndexOf("$") = -1 Then  'If not temp computer account
                         ' Bit 2 of userAccountControl is the account-disabled flag, so any value
                         ' with that bit set, e.g. 514, gets the disabled icon.
                         If objResult.GetDirectoryEntry().Properties("userAccountControl").Value And 2 Then  'If disabled
                             ' Name is the relative name such as "CN=John Smith", so Remove(0, 3)
                             ' strips "CN=" and shows "John Smith"; the item key is the full LDAP
                             ' path.
-                            lstResults.Items.Add("LDAP://" + domain + "/" + objResult.GetDirectoryEntry().Name.ToString + "," + inwhatou, objResult.GetDirectoryEntry().Name.ToString.Remove(0, 3), 5)
+                            lstResults.Items.Add("LDAP://" + domain + "/" + objResult.GetDirectoryEntry().Name + "," + inwhatou, objResult.GetDirectoryEntry().Name.Remove(0, 3), 5)
                             'Then add a special icon 5 - thus showing it as disabled
                         Else
-                            lstResults.Items.Add("LDAP://" + domain + "/" + objResult.GetDirectoryEntry().Name.ToString + "," + inwhatou, objResult.GetDirectoryEntry().Name.ToString.Remove(0, 3), 4)
+                            lstResults.Items.Add("LDAP://" + domain + "/" + objResult.GetDirectoryEntry().Name + "," + inwhatou, objResult.GetDirectoryEntry().Name.Remove(0, 3), 4)
                             'If not disabled add nice icon 4 - the user icon in our ImageList
                         End If
                         ' Add appends at the end, so the last item is the one just added; the
@@ -48,7 +48,7 @@ Partial Public Class SimpleAD
             objEntry.Close()
 
         Else    'The same thing as above but without logging in
-            Dim ldapString As New String("LDAP://" + domain + "/" + inwhatou)
+            Dim ldapString As String = "LDAP://" + domain + "/" + inwhatou
             If inwhatou = Nothing Then
                 ldapString = ldapString.TrimEnd("/")
             End If
@@ -59,12 +59,12 @@ Partial Public Class SimpleAD
             Dim results As DirectoryServices.SearchResultCollection = mySearcher.FindAll()
             For Each objResult As DirectoryServices.SearchResult In results
                 If Not (mySearcher Is Nothing) Then
-                    If objResult.GetDirectoryEntry().Name.ToString.IndexOf("$") = -1 Then   'If a normal computer or user account (not temp)
+                    If objResult.GetDirectoryEntry().Name.IndexOf("$") = -1 Then   'If a normal computer or user account (not temp)
                         If objResult.GetDirectoryEntry().Properties("userAccountControl").Value And 2 Then  'If disabled account
-                            lstResults.Items.Add("LDAP://" + domain + "/" + objResult.GetDirectoryEntry().Name.ToString + "," + inwhatou, objResult.GetDirectoryEntry().Name.ToString.Remove(0, 3), 5)
+                            lstResults.Items.Add("LDAP://" + domain + "/" + objResult.GetDirectoryEntry().Name + "," + inwhatou, objResult.GetDirectoryEntry().Name.Remove(0, 3), 5)
                             'Show a special icon that is used for disabled user accounts
                         Else
-                            lstResults.Items.Add("LDAP://" + domain + "/" + objResult.GetDirectoryEntry().Name.ToString + "," + inwhatou, objResult.GetDirectoryEntry().Name.ToString.Remove(0, 3), 4)
+                            lstResults.Items.Add("LDAP://" + domain + "/" + objResult.GetDirectoryEntry().Name + "," + inwhatou, objResult.GetDirectoryEntry().Name.Remove(0, 3), 4)
                             'Show a normal user icon
                         End If
                         lstResults.Items(lstResults.Items.Count - 1).Tag = "user"
@@ -102,7 +102,7 @@ Partial Public Class SimpleAD
             '   forwhat: Specifies what we are looking for
 
             Dim safewhat As String = If(forwhat, "").Replace("\", "\5c").Replace("*", "\2a").Replace("(", "\28").Replace(")", "\29").Replace(vbNullChar, "\00")
-            Dim ldapString As New String("LDAP://" + domain + "/" + ldap)    'Get the LDAP path to the domain
+            Dim ldapString As String = "LDAP://" + domain + "/" + ldap    'Get the LDAP path to the domain
             Dim objEntry As New DirectoryServices.DirectoryEntry(ldapString)    'We create our entry point (aka it points to our domain)
             Dim mySearcher As New DirectoryServices.DirectorySearcher(objEntry) 'Create an object that will search for our items
             ' safewhat has \ * ( ) and NUL replaced by hex escapes, backslash first so the new
@@ -118,7 +118,7 @@ Partial Public Class SimpleAD
                     itemtoadd = lst_sysinfo.Items.Add("LDAP://" + objResult.GetDirectoryEntry.Properties("distinguishedName").Value.ToString, 0)
                     itemtoadd.SubItems.Add("User")
                     lstsr.Items.Add("LDAP://" + objResult.GetDirectoryEntry.Properties("distinguishedName").Value.ToString, _
-                    objResult.GetDirectoryEntry().Name.ToString.Remove(0, 3), 4)
+                    objResult.GetDirectoryEntry().Name.Remove(0, 3), 4)
                     'We give it a nice icon so we can see that it's a user, result is in distinguishedName
                     lstsr.Items(lstsr.Items.Count - 1).Tag = "user"    'Add a tag that we can check on
                 End If
@@ -132,7 +132,7 @@ Partial Public Class SimpleAD
             For Each objResult As DirectoryServices.SearchResult In foundresults
                 If Not (mySearcher Is Nothing) Then
                     lstsr.Items.Add("LDAP://" + objResult.GetDirectoryEntry.Properties("distinguishedName").Value.ToString, _
-                        objResult.GetDirectoryEntry().Name.ToString.Remove(0, 3), 0)
+                        objResult.GetDirectoryEntry().Name.Remove(0, 3), 0)
                     'For each result that matched our search parameters, add it to our search results listview, add the result as metadata,
                     'and display icon 0
                     lstsr.Items(lstsr.Items.Count - 1).Tag = "computer"
@@ -222,14 +222,14 @@ Partial Public Class SimpleAD
         ElseIf defaultpcclick = "VNC" Then  'If default action is VNC
             Try
                 ' The item text is passed to the VNC viewer as the host to connect to.
-                Process.Start(vncpath, sender.SelectedItems(0).Text.ToString)
+                Process.Start(vncpath, sender.SelectedItems(0).Text)
             Catch
                 MsgBox("VNC not found", MsgBoxStyle.Critical)
             End Try
         Else    'If default action is remote desktop
             Try
                 ' "/v host" makes Remote Desktop connect straight to that computer.
-                Process.Start("mstsc.exe", "/v " + sender.SelectedItems(0).Text.ToString)
+                Process.Start("mstsc.exe", "/v " + sender.SelectedItems(0).Text)
             Catch
                 MsgBox("Problem starting Remote Desktop", MsgBoxStyle.Critical)
             End Try
