@@ -27,7 +27,7 @@ Partial Public Class SimpleAD
                     If objResult.GetDirectoryEntry().Name.IndexOf("$") = -1 Then  'If not temp computer account
                         ' Bit 2 of userAccountControl is the account-disabled flag, so any value
                         ' with that bit set, e.g. 514, gets the disabled icon.
-                        If objResult.GetDirectoryEntry().Properties("userAccountControl").Value And 2 Then  'If disabled
+                        If objResult.GetDirectoryEntry().Properties("userAccountControl").Value And ACCOUNTDISABLED Then  'If disabled
                             ' Name is the relative name such as "CN=John Smith", so Remove(0, 3)
                             ' strips "CN=" and shows "John Smith"; the item key is the full LDAP
                             ' path.
@@ -60,7 +60,7 @@ Partial Public Class SimpleAD
             For Each objResult As DirectoryServices.SearchResult In results
                 If Not (mySearcher Is Nothing) Then
                     If objResult.GetDirectoryEntry().Name.IndexOf("$") = -1 Then   'If a normal computer or user account (not temp)
-                        If objResult.GetDirectoryEntry().Properties("userAccountControl").Value And 2 Then  'If disabled account
+                        If objResult.GetDirectoryEntry().Properties("userAccountControl").Value And ACCOUNTDISABLED Then  'If disabled account
                             lstResults.Items.Add("LDAP://" + domain + "/" + objResult.GetDirectoryEntry().Name + "," + inwhatou, objResult.GetDirectoryEntry().Name.Remove(0, 3), 5)
                             'Show a special icon that is used for disabled user accounts
                         Else
