@@ -17,21 +17,6 @@ Partial Public Class SimpleAD
         Dim toStart() As String = WhatPC.Split(",")
         Dim ComputerStr As String
         Dim Win32() As String = {"Win32_OperatingSystem", "Win32_Processor", "Win32_ComputerSystem", "Win32_LogicalDisk", "Win32_NetworkAdapter", "Win32_VideoController", "Win32_SoundDevice", "Win32_Printer"}
-        Const Win32_OS As Integer = 0
-        Const Win32_CPU As Integer = 1
-        Const Win32_CS As Integer = 2
-        Const Win32_HDD As Integer = 3
-        Const Win32_Network As Integer = 4
-        Const Win32_VidCard As Integer = 5
-
-        Dim Col(5)() As String
-        Col(Win32_OS) = New String() {"Caption", "CSDVersion"}
-        Col(Win32_CPU) = New String() {"Caption"}
-        Col(Win32_CS) = New String() {"TotalPhysicalMemory"}
-        Col(Win32_HDD) = New String() {"Caption", "Size", "FreeSpace"}
-        Col(Win32_Network) = New String() {"Name", "AdapterType", "MACAddress"}
-        Col(Win32_VidCard) = New String() {"Caption", "AdapterRAM", "VideoModeDescription"}
-
         Dim retObjSet As WbemScripting.SWbemObjectSet
         Dim LVI As ListViewItem
         Dim objItem As WbemScripting.SWbemObject
