@@ -33,47 +33,46 @@ Partial Public Class SimpleAD
         Me.Update()
         For Each ComputerStr In toStart
             LVI = lst_sysinfo.Items.Add(ComputerStr)
-            Dim A As WbemScripting.SWbemServices
+            Dim objWMIService As WbemScripting.SWbemServices
             Dim I As Integer
-            Dim Osmang As WbemScripting.SWbemObject
             Try
                 ' If the connection fails, the row holds only the name and "Failed to Connect",
                 ' and none of the classes are queried for that computer.
-                A = GetObject("winmgmts:\\" & ComputerStr.Trim)
+                objWMIService = GetObject("winmgmts:\\" & ComputerStr.Trim)
             Catch
                 LVI.SubItems.Add("Failed to Connect")
                 Continue For
             End Try
             For I = 0 To 7
-                retObjSet = A.InstancesOf(Win32(I), 16)
+                retObjSet = objWMIService.InstancesOf(Win32(I), 16)
                 ' Resetting tmp for each class keeps one column per class. A class with no
                 ' instances still adds an empty column.
                 Dim tmp As Object = ""
                 If Win32(I) = "Win32_OperatingSystem" Then
-                    For Each Osmang In retObjSet
+                    For Each objItem In retObjSet
                         ' The operating system contributes two columns per instance, caption and
                         ' service pack.
-                        LVI.SubItems.Add(Osmang.Properties_.Item("Caption", 0).Value.ToString)
-                        LVI.SubItems.Add(Osmang.Properties_.Item("CSDVersion", 0).Value.ToString)
+                        LVI.SubItems.Add(objItem.Properties_.Item("Caption", 0).Value.ToString)
+                        LVI.SubItems.Add(objItem.Properties_.Item("CSDVersion", 0).Value.ToString)
                     Next
                 End If
                 If Win32(I) = "Win32_Processor" Then
-                    For Each Osmang In retObjSet
+                    For Each objItem In retObjSet
                         If tmp <> "" Then
-                            tmp = tmp & ", " & Osmang.Properties_.Item("Name", 0).Value.ToString.Trim
+                            tmp = tmp & ", " & objItem.Properties_.Item("Name", 0).Value.ToString.Trim
                         Else
-                            tmp = Osmang.Properties_.Item("Name", 0).Value.ToString.Trim
+                            tmp = objItem.Properties_.Item("Name", 0).Value.ToString.Trim
                         End If
                     Next
                     LVI.SubItems.Add(tmp)
                 End If
                 If Win32(I) = "Win32_ComputerSystem" Then
-                    For Each Osmang In retObjSet
+                    For Each objItem In retObjSet
                         ' The value is in bytes and is shown in MB until it reaches 1000 MB, then
                         ' in GB. For example, 8589934592 bytes is 8192 MB, shown as 8GB. A value
                         ' of 0 is kept as "0" without a unit. Each instance overwrites tmp, so
                         ' only the last one is shown.
-                        tmp = Osmang.Properties_.Item("TotalPhysicalMemory", 0).Value.ToString
+                        tmp = objItem.Properties_.Item("TotalPhysicalMemory", 0).Value.ToString
                         If Int(tmp) > 0 Then
                             tmp = Math.Round(((Int(tmp) / 1024) / 1024)).ToString
                             If Int(tmp) >= 1000 Then
@@ -86,45 +85,45 @@ Partial Public Class SimpleAD
                     LVI.SubItems.Add(tmp)
                 End If
                 If Win32(I) = "Win32_LogicalDisk" Then
-                    For Each Osmang In retObjSet
+                    For Each objItem In retObjSet
                         ' Each disk is written as caption, size, "/", free space with no
                         ' separator. For example, "C:100GB/40GB" comes from a Size of
                         ' 107374182400. Disks after the first are joined with ", ".
-                        Dim Sizetty, Usedtty, FirstSize, FirstUsed As Object
+                        Dim DiskSize, DiskFree, FirstSize, FirstFree As Object
                         If tmp <> "" Then
-                            Sizetty = Osmang.Properties_.Item("Size", 0).Value.ToString
+                            DiskSize = objItem.Properties_.Item("Size", 0).Value.ToString
                             ' A conversion failure is swallowed and leaves the raw byte string in
                             ' place.
                             Try
-                                If Int(Sizetty) > 0 Then
-                                    Sizetty = Math.Round(((Int(Sizetty) / 1024) / 1024)).ToString
-                                    If Int(Sizetty) >= 1000 Then
-                                        Sizetty = Math.Round(((Int(Sizetty) / 1024))).ToString & "GB"
+                                If Int(DiskSize) > 0 Then
+                                    DiskSize = Math.Round(((Int(DiskSize) / 1024) / 1024)).ToString
+                                    If Int(DiskSize) >= 1000 Then
+                                        DiskSize = Math.Round(((Int(DiskSize) / 1024))).ToString & "GB"
                                     Else
-                                        Sizetty = Sizetty & "MB"
+                                        DiskSize = DiskSize & "MB"
                                     End If
                                 End If
                             Catch
                             End Try
-                            Usedtty = Osmang.Properties_.Item("FreeSpace", 0).Value.ToString
+                            DiskFree = objItem.Properties_.Item("FreeSpace", 0).Value.ToString
                             Try
-                                If Int(Usedtty) > 0 Then
-                                    Usedtty = Math.Round(((Int(Usedtty) / 1024) / 1024)).ToString
-                                    If Int(Usedtty) >= 1000 Then
-                                        Usedtty = Math.Round(((Int(Usedtty) / 1024))).ToString & "GB"
+                                If Int(DiskFree) > 0 Then
+                                    DiskFree = Math.Round(((Int(DiskFree) / 1024) / 1024)).ToString
+                                    If Int(DiskFree) >= 1000 Then
+                                        DiskFree = Math.Round(((Int(DiskFree) / 1024))).ToString & "GB"
                                     Else
-                                        Usedtty = Usedtty & "MB"
+                                        DiskFree = DiskFree & "MB"
                                     End If
                                 End If
                             Catch
                             End Try
-                            If Sizetty <> "" Or Usedtty <> "" Then
-                                tmp = tmp & ", " & Osmang.Properties_.Item("Caption", 0).Value.ToString & Sizetty & "/" & Usedtty
+                            If DiskSize <> "" Or DiskFree <> "" Then
+                                tmp = tmp & ", " & objItem.Properties_.Item("Caption", 0).Value.ToString & DiskSize & "/" & DiskFree
                             Else
-                                tmp = tmp & ", " & Osmang.Properties_.Item("Caption", 0).Value.ToString
+                                tmp = tmp & ", " & objItem.Properties_.Item("Caption", 0).Value.ToString
                             End If
                         Else
-                            FirstSize = Osmang.Properties_.Item("Size", 0).Value.ToString
+                            FirstSize = objItem.Properties_.Item("Size", 0).Value.ToString
                             Try
                                 If Int(FirstSize) > 0 Then
                                     FirstSize = Math.Round(((Int(FirstSize) / 1024) / 1024)).ToString
@@ -136,70 +135,70 @@ Partial Public Class SimpleAD
                                 End If
                             Catch
                             End Try
-                            FirstUsed = Osmang.Properties_.Item("FreeSpace", 0).Value.ToString
+                            FirstFree = objItem.Properties_.Item("FreeSpace", 0).Value.ToString
                             Try
-                                If Int(FirstUsed) > 0 Then
-                                    FirstUsed = Math.Round(((Int(FirstUsed) / 1024) / 1024)).ToString
-                                    If Int(FirstUsed) >= 1000 Then
-                                        FirstUsed = Math.Round(((Int(FirstUsed) / 1024))).ToString & "GB"
+                                If Int(FirstFree) > 0 Then
+                                    FirstFree = Math.Round(((Int(FirstFree) / 1024) / 1024)).ToString
+                                    If Int(FirstFree) >= 1000 Then
+                                        FirstFree = Math.Round(((Int(FirstFree) / 1024))).ToString & "GB"
                                     Else
-                                        FirstUsed = FirstUsed & "MB"
+                                        FirstFree = FirstFree & "MB"
                                     End If
                                 End If
                             Catch
                             End Try
-                            If FirstSize <> "" Or FirstUsed <> "" Then
-                                tmp = Osmang.Properties_.Item("Caption", 0).Value.ToString & FirstSize & "/" & FirstUsed
+                            If FirstSize <> "" Or FirstFree <> "" Then
+                                tmp = objItem.Properties_.Item("Caption", 0).Value.ToString & FirstSize & "/" & FirstFree
                             Else
-                                tmp = Osmang.Properties_.Item("Caption", 0).Value.ToString
+                                tmp = objItem.Properties_.Item("Caption", 0).Value.ToString
                             End If
                         End If
                     Next
                     LVI.SubItems.Add(tmp)
                 End If
                 If Win32(I) = "Win32_NetworkAdapter" Then
-                    For Each Osmang In retObjSet
+                    For Each objItem In retObjSet
                         Try
                             ' Only adapters whose NetConnectionID reads as an empty string are
                             ' skipped. If reading it throws, the error is ignored and the adapter
                             ' is still listed.
-                            If Win32(I) = "Win32_NetworkAdapter" And Osmang.Properties_.Item("NetConnectionID", 0).Value.ToString = "" Then Continue For
+                            If Win32(I) = "Win32_NetworkAdapter" And objItem.Properties_.Item("NetConnectionID", 0).Value.ToString = "" Then Continue For
                         Catch e As Exception
                         End Try
                         If tmp <> "" Then
-                            tmp = tmp & ", " & Osmang.Properties_.Item("Name", 0).Value.ToString.Trim & " (" & Osmang.Properties_.Item("MACAddress", 0).Value.ToString.Trim & ")"
+                            tmp = tmp & ", " & objItem.Properties_.Item("Name", 0).Value.ToString.Trim & " (" & objItem.Properties_.Item("MACAddress", 0).Value.ToString.Trim & ")"
                         Else
-                            tmp = Osmang.Properties_.Item("Name", 0).Value.ToString.Trim & " (" & Osmang.Properties_.Item("MACAddress", 0).Value.ToString.Trim & ")"
+                            tmp = objItem.Properties_.Item("Name", 0).Value.ToString.Trim & " (" & objItem.Properties_.Item("MACAddress", 0).Value.ToString.Trim & ")"
                         End If
                     Next
                     LVI.SubItems.Add(tmp)
                 End If
                 If Win32(I) = "Win32_VideoController" Then
-                    For Each Osmang In retObjSet
+                    For Each objItem In retObjSet
                         If tmp <> "" Then
-                            tmp = tmp & ", " & Osmang.Properties_.Item("Caption", 0).Value.ToString
+                            tmp = tmp & ", " & objItem.Properties_.Item("Caption", 0).Value.ToString
                         Else
-                            tmp = Osmang.Properties_.Item("Caption", 0).Value.ToString
+                            tmp = objItem.Properties_.Item("Caption", 0).Value.ToString
                         End If
                     Next
                     LVI.SubItems.Add(tmp)
                 End If
                 If Win32(I) = "Win32_SoundDevice" Then
-                    For Each Osmang In retObjSet
+                    For Each objItem In retObjSet
                         If tmp <> "" Then
-                            tmp = tmp & ", " & Osmang.Properties_.Item("Caption", 0).Value.ToString
+                            tmp = tmp & ", " & objItem.Properties_.Item("Caption", 0).Value.ToString
                         Else
-                            tmp = Osmang.Properties_.Item("Caption", 0).Value.ToString
+                            tmp = objItem.Properties_.Item("Caption", 0).Value.ToString
                         End If
                     Next
                     LVI.SubItems.Add(tmp)
                 End If
                 If Win32(I) = "Win32_Printer" Then
-                    For Each Osmang In retObjSet
+                    For Each objItem In retObjSet
                         If tmp <> "" Then
-                            tmp = tmp & ", " & Osmang.Properties_.Item("Caption", 0).Value.ToString
+                            tmp = tmp & ", " & objItem.Properties_.Item("Caption", 0).Value.ToString
                         Else
-                            tmp = Osmang.Properties_.Item("Caption", 0).Value.ToString
+                            tmp = objItem.Properties_.Item("Caption", 0).Value.ToString
                         End If
                     Next
                     LVI.SubItems.Add(tmp)
