@@ -8,21 +8,12 @@ Partial Public Class SimpleAD
         ' As the mouse hovers over the computer object in the menu, renew the WMI loop
         ' Loop will find all network and USB connected printers.
 
-        ' *change the target of the query string to Win32_Printer
-        Dim qstring(0) As String
-        qstring(0) = "Win32_Printer"
-
-        ' Set up the query elements
-        Dim i As Integer
-
-        Dim q()() As String = New String()() {New String() {"Caption", "CSDVersion"}, New String() {"Caption"}, New String() {"TotalPhysicalMemory"}, New String() {"Caption", "Size", "FreeSpace"}, New String() {"Name", "AdapterType", "MACAddress"}, New String() {"Caption", "AdapterRAM", "VideoModeDescription"}}
         Dim wbemObjectSet As SWbemObjectSet
         Dim objWMIService As SWbemServices
 
         ' Set up the desired properties to retreive from the query (temp = 1 row; objects to populate = the item selected)
         Dim strClient As String
         Dim objItem As SWbemObject
-        Dim oldCaption As Object
 
         ' *For the computer selected in the listview
         If (lstResults.SelectedItems.Count = 1) Then
@@ -41,21 +32,14 @@ Partial Public Class SimpleAD
                 ClearPrinterQueaToolStripMenuItem.Enabled = False
                 Exit Sub
             End Try
-            ' i is never assigned, so it is 0 and this queries Win32_Printer. Flag 16 returns
-            ' results right away rather than waiting for the whole set.
-            wbemObjectSet = objWMIService.InstancesOf(qstring(i), 16)
+            ' Flag 16 returns results right away rather than waiting for the whole set.
+            wbemObjectSet = objWMIService.InstancesOf("Win32_Printer", 16)
 
-            oldCaption = ""
             For Each objItem In wbemObjectSet
 
-                ' Check for different printing devices (network and USB)
-                If oldCaption <> "" Then
-                    ' Each printer's Caption is both the submenu text and, through clear_Click,
-                    ' the printer name passed on.
-                    ClearPrinterQueaToolStripMenuItem.DropDownItems.Add(objItem.Properties_.Item("Caption", 0).Value.ToString(), Nothing, AddressOf Me.clear_Click)
-                Else
-                    ClearPrinterQueaToolStripMenuItem.DropDownItems.Add(objItem.Properties_.Item("Caption", 0).Value.ToString(), Nothing, AddressOf Me.clear_Click)
-                End If
+                ' Each printer's Caption is both the submenu text and, through clear_Click,
+                ' the printer name passed on.
+                ClearPrinterQueaToolStripMenuItem.DropDownItems.Add(objItem.Properties_.Item("Caption", 0).Value.ToString(), Nothing, AddressOf Me.clear_Click)
 
                 ClearPrinterQueaToolStripMenuItem.Enabled = True
 

@@ -26,11 +26,9 @@ Partial Public Class SimpleAD
         'show logon if required every time program starts
         logon.Hide()
         If logonrequired Then
-            Dim loginform As New logon
             ' The default logon instance is shown because searchou, findgroups and findcomputers
             ' later read the credentials from its text boxes.
             logon.ShowDialog()
-            loginform = Nothing
         End If
 
         domain = ini.INIRead(iniPath, "Domain-Setting", "Domain-Name")
