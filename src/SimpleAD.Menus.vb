@@ -297,7 +297,7 @@ Partial Public Class SimpleAD
         Dim itm
         ' No tag check is made here, so every selected item is sent the same code.
         For Each itm In lstResults.SelectedItems
-            logoff(itm.Text, power_down.ToString)
+            logoff(itm.Text, power_down)
         Next
     End Sub
 
